@@ -39,6 +39,7 @@ Public Class Wallpaper
 
         ' This stores tcOriginalPath, not path. CheckWallpaper compares against this value.
         key.SetValue("ConvertedWallpaper", tcOriginalPath)
+        key.Close()
 
         ' This must come after the registry writes so that the style is already set when the
         ' wallpaper is applied.
@@ -63,6 +64,7 @@ Public Class Wallpaper
         key = My.Computer.Registry.CurrentUser.OpenSubKey("Control Panel\Desktop", True)
 
         lcConvertedWallpaper = CType(key.GetValue("ConvertedWallpaper"), String)
+        key.Close()
 
         ' A missing value reads as Nothing.
         Return (lcConvertedWallpaper = tcPath)
