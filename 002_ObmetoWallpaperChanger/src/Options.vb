@@ -341,7 +341,7 @@ Public Class Options
                 Case Else
                     ' The random index is advanced by one at the next step like the ordered
                     ' positions.
-                    llRandom = loRandom.Next(0, moPictures.Count - 1)
+                    llRandom = loRandom.Next(0, moPictures.Count)
             End Select
             ' Advances one step past the current picture and wraps after the last one, so with
             ' NameAsc over a.jpg, b.jpg and c.jpg where c.jpg is current, the next picture is
