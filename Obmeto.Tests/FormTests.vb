@@ -5,7 +5,7 @@ Public Class FormTests
 
     <Fact>
     Public Sub StartCreatesTheMainFormThatLoads()
-        File.Delete(OptionsFile)
+        ForgetOptions()
         Dim loApplication As Object = Global.Obmeto.WallpaperChanger.My.MyProject.Application
         Dim loType As Type = GetType(Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase)
         loType.GetMethod("OnCreateMainForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(loApplication, Nothing)

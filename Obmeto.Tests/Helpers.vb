@@ -29,15 +29,20 @@ Friend Module Helpers
         Return lcPath
     End Function
 
+    ''' <summary>Removes the saved options, as before the program's first run.</summary>
+    Friend Sub ForgetOptions()
+        If File.Exists(OptionsFile) Then File.Delete(OptionsFile)
+    End Sub
+
     ''' <summary>A MainClass as the program makes it when no options were saved yet.</summary>
     Friend Function NewMain() As MainClass
-        If File.Exists(OptionsFile) Then File.Delete(OptionsFile)
+        ForgetOptions()
         Return New MainClass()
     End Function
 
     ''' <summary>The settings window as the program shows it when no options were saved yet.</summary>
     Friend Function NewForm() As frmMain
-        If File.Exists(OptionsFile) Then File.Delete(OptionsFile)
+        ForgetOptions()
         Dim loForm As New frmMain()
         loForm.Show()
         Return loForm
