@@ -87,18 +87,21 @@ Public Class FormTests
 
     <Fact>
     Public Sub WatchReloadsTheFolderWhenPicturesAreAddedOrRemoved()
-        Dim lcFolder As String = PictureFolder("a.jpg", "b.jpg")
+        Dim lcFolder As String = PictureFolder("a.jpg", "b.bmp", "c.jpeg")
         Using loForm As frmMain = NewForm()
             ChooseFolder(loForm, lcFolder)
             loForm.BtnStart.PerformClick()
             loForm.TM1.Interval = 100
 
-            Dim lcAdded As String = AddPicture(lcFolder, "c.jpg")
-            Dim loTexts As List(Of String) = Answer(Sub() Pump(3000, Function() loForm.LstPics.Items.Count = 3))
+            ' Ticks over an unchanged folder of all three kinds of picture tell nothing.
+            Assert.Empty(Answer(Sub() Pump(1000)))
+
+            Dim lcAdded As String = AddPicture(lcFolder, "d.jpg")
+            Dim loTexts As List(Of String) = Answer(Sub() Pump(3000, Function() loForm.LstPics.Items.Count = 4))
             Assert.Equal({"Pictures were added to the working directory and it was successfully reloaded."}, loTexts)
 
             File.Delete(lcAdded)
-            loTexts = Answer(Sub() Pump(3000, Function() loForm.LstPics.Items.Count = 2))
+            loTexts = Answer(Sub() Pump(3000, Function() loForm.LstPics.Items.Count = 3))
             Assert.Equal({"Pictures were removed from the working directory and it was successfully reloaded."}, loTexts)
             Assert.True(MainOf(loForm).goOptions.ServiceStarted)
             loForm.BtnStop.PerformClick()
