@@ -17,6 +17,36 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub RestartShowsTheSavedOptionsAndGoesOnWatching()
+        Dim lcFolder As String = PictureFolder("b.jpg", "a.jpg")
+        Dim loSaved As MainClass = NewMain()
+        loSaved.goOptions.SetWorkingDirectory(lcFolder)
+        loSaved.goOptions.Order = Options.OrderBy.NameDesc
+        loSaved.goOptions.Minutes = 45
+        loSaved.goOptions.ServiceStarted = True
+        loSaved.SaveOptions()
+        Using loForm As New frmMain()
+            loForm.Show()
+            Assert.Equal({"a.jpg", "b.jpg"}, loForm.LstPics.Items.Cast(Of String)())
+            Assert.Equal("Name (descending)", loForm.CboOrder.Text)
+            Assert.Equal(45, loForm.NumMinutes.Value)
+            Assert.True(loForm.BtnStop.Enabled)
+            Assert.True(loForm.TM1.Enabled)
+            loForm.BtnStop.PerformClick()
+            loForm.NF1.Visible = False
+        End Using
+
+        ' The saved folder was removed in between.
+        Directory.Delete(lcFolder, True)
+        Using loForm As New frmMain()
+            Dim loTexts As List(Of String) = Answer(Sub() loForm.Show())
+            Assert.Equal({"The working directory " & lcFolder & " no longer can be found. It may have been removed or is in a removable/network drive wich is not connected. The Obmeto Wallpaper Changer was stopped."}, loTexts)
+            Assert.False(MainOf(loForm).goOptions.ServiceStarted)
+            Assert.True(loForm.BtnStart.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ChoosingAFolderFillsThePictureList()
         Using loForm As frmMain = NewForm()
             ChooseFolder(loForm, PictureFolder("b.jpg", "a.jpg", "c.jpg"))
