@@ -14,12 +14,13 @@ case "${1:-}" in
   test)
     dotnet build Obmeto.Tests/Obmeto.Tests.vbproj
     packages=$(dotnet nuget locals global-packages --list | sed 's/^global-packages: *//')
-    # The tests get a home of their own: the options file and the wallpaper live under it.
+    # The tests get a home of their own: the options file and the wallpaper live under it. They run
+    # in the runner's own domain: Mono's unloading of a test domain at the end can hang the runner.
     home=$(mktemp -d)
     desktop_key "$home"
     HOME=$home xvfb-run -a -s "-screen 0 1280x1024x24" mono \
       "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
-      Obmeto.Tests/bin/Debug/net48/Obmeto.Tests.dll -parallel none ;;
+      Obmeto.Tests/bin/Debug/net48/Obmeto.Tests.dll -parallel none -noappdomain ;;
   start)
     dotnet build 002_ObmetoWallpaperChanger/src/ObmetoWallpaperChanger.vbproj
     desktop_key "$HOME"
