@@ -68,6 +68,10 @@ Public Class Options
     Private mbServiceStarted As Boolean = False
     Private mbShowPictureName As Boolean = True
     Private mnChangePicture As Integer = 1
+    ''' <summary>
+    ''' The patterns of the picture files that a working directory is loaded with.
+    ''' </summary>
+    Friend Shared ReadOnly PictureFiles As String() = Split("*.jpg;*.jpeg;*.bmp", ";")
 
 
     ''' <summary>
@@ -404,7 +408,7 @@ Public Class Options
     Public Function SetWorkingDirectory(ByVal tcPath As String) As Boolean
         Dim lbResult As Boolean = False
         Dim lnPictures As Long = -1
-        Dim larrFileExtensions As String() = Split("*.jpg;*.jpeg;*.bmp", ";")
+        Dim larrFileExtensions As String() = PictureFiles
         Dim lcPicture As String
         Dim lnIndex As Long = 0
         ' Nothing or an empty string clears the folder and picture list and counts as success; an

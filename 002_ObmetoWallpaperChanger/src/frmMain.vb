@@ -412,10 +412,10 @@ Public Class frmMain
     End Sub
 
     Private Sub CountPictures()
-        ' Top-level *.jpg, *.jpeg and *.bmp files are counted, the same set that goOptions loads,
-        ' so the number compares with PicturesCount. GetFiles throws if the folder is gone, so the
-        ' folder must still exist on every tick.
-        Dim lnNow As Int32 = My.Computer.FileSystem.GetFiles(Me.TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly, Split("*.jpg;*.jpeg;*.bmp", ";")).Count
+        ' Top-level pictures are counted with the patterns that goOptions loads, so the number
+        ' compares with PicturesCount. GetFiles throws if the folder is gone, so the folder must
+        ' still exist on every tick.
+        Dim lnNow As Int32 = My.Computer.FileSystem.GetFiles(Me.TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly, Options.PictureFiles).Count
         Dim lnThen As Int32 = Me.loMain.goOptions.PicturesCount
 
         ' While the window is hidden, results go to tray balloons; while it is shown, they go to
