@@ -28,6 +28,12 @@ Public Class OptionsTests
             loPicked.Add(Path.GetFileName(loOptions.GetNextPicture()))
         Next
         Assert.Equal(tcExpected, String.Join(" ", loPicked))
+
+        ' Another folder, of one picture: the current picture is not in it, and then it is the only one.
+        loOptions.SetWorkingDirectory(PictureFolder("x.jpg"))
+        Dim loOne As Task(Of String()) = Task.Run(Function() {loOptions.GetNextPicture(), loOptions.GetNextPicture()})
+        Assert.True(loOne.Wait(5000), "GetNextPicture never returned")
+        Assert.Equal({"x.jpg", "x.jpg"}, loOne.Result.Select(Function(lcPath) Path.GetFileName(lcPath)))
     End Sub
 
     <Fact>
@@ -42,6 +48,9 @@ Public Class OptionsTests
                     Assert.NotEqual(lcPrevious, lcNext)
                     lcPrevious = lcNext
                 Next
+                ' One picture comes again.
+                Dim loOne As Options = Loaded(PictureFolder("x.jpg"), Options.OrderBy.Random)
+                Assert.Equal(loOne.GetNextPicture(), loOne.GetNextPicture())
             End Sub)
         Assert.True(loAlternation.Wait(5000), "GetNextPicture never returned")
 

@@ -300,7 +300,7 @@ Public Class Options
 
         loRandom = New Random
         ' Repeats until the chosen path differs from the current picture, so the same wallpaper is
-        ' not set twice in a row.
+        ' not set twice in a row; a folder of one picture gives that picture again.
         Do While Not lbIterate
             Select Case mnOrder
                 Case OrderBy.NameAsc
@@ -349,8 +349,9 @@ Public Class Options
             End Select
             ' Advances one step past the current picture and wraps after the last one, so with
             ' NameAsc over a.jpg, b.jpg and c.jpg where c.jpg is current, the next picture is
-            ' a.jpg.
-            If llRandom = moPictures.Count - 1 Then llRandom = 0 Else llRandom += 1
+            ' a.jpg. A current picture that is not in the folder (the scan ran past the end)
+            ' starts the order at its first picture.
+            If llRandom >= moPictures.Count - 1 Then llRandom = 0 Else llRandom += 1
             If mnOrder = OrderBy.Random Then
                 lbIterate = (mcCurrentPicture <> moPictures(llRandom).PicturePath)
             Else
@@ -358,6 +359,7 @@ Public Class Options
                 ' llRandom is a position in that sequence.
                 lbIterate = (mcCurrentPicture <> loPictures.ElementAtOrDefault(llRandom).PicturePath)
             End If
+            If moPictures.Count = 1 Then lbIterate = True
         Loop
         If mnOrder = OrderBy.Random Then
             mcCurrentPicture = moPictures(llRandom).PicturePath
