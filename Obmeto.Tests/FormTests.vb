@@ -185,6 +185,27 @@ Public Class FormTests
             Assert.Equal(MainOf(loForm).goOptions.Pictures.Select(Function(toPicture) toPicture.PicturePath), loShown)
             Assert.True(lbClosed)
             Assert.Empty(Application.OpenForms.OfType(Of frmSlideShow)())
+
+            ' A picture that is gone by its turn ends the show with one message.
+            File.Delete(loShown(1))
+            Dim loTexts As List(Of String) = Answer(
+                Sub()
+                    loForm.BtnSlideShow.PerformClick()
+                    Pump(3000)
+                End Sub)
+            Assert.Equal({"Picture files are no longer acessible."}, loTexts)
+
+            ' With the changer on, its watch reloads the folder before that picture's turn.
+            Dim lcFolder As String = PictureFolder("a.jpg", "b.jpg")
+            ChooseFolder(loForm, lcFolder)
+            loForm.BtnStart.PerformClick()
+            loForm.TM1.Interval = 100
+            loTexts = Answer(Sub() loForm.BtnSlideShow.PerformClick(),
+                Sub(toOpen As Form)
+                    If TypeOf toOpen Is frmSlideShow Then File.Delete(Path.Combine(lcFolder, "b.jpg"))
+                End Sub)
+            Assert.Equal({"Pictures were removed from the working directory and it was successfully reloaded.", "Picture files are no longer acessible."}, loTexts)
+            loForm.BtnStop.PerformClick()
         End Using
     End Sub
 

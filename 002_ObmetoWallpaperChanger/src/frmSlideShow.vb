@@ -88,13 +88,15 @@ Public Class frmSlideShow
 
     Private Sub ChangePicture()
 
-        If My.Computer.FileSystem.FileExists(loMain.goOptions.Pictures(lnCurPic).PicturePath) Then
+        ' While the changer runs, its watch may have reloaded the folder with fewer pictures.
+        If lnCurPic < loMain.goOptions.PicturesCount AndAlso My.Computer.FileSystem.FileExists(loMain.goOptions.Pictures(lnCurPic).PicturePath) Then
             Pic1.ImageLocation = loMain.goOptions.Pictures(lnCurPic).PicturePath
 
             If lbShowName Then
                 Label1.Text = loMain.goOptions.Pictures(lnCurPic).PictureName
             End If
         Else
+            TM.Stop()
             Cursor.Show()
             MsgBox("Picture files are no longer acessible.", MsgBoxStyle.Critical, "Obmeto Wallpaper Changer")
             Me.Close()
