@@ -134,7 +134,12 @@ Public Class FormTests
             loTexts = Answer(Sub() Pump(3000, Function() loForm.LstPics.Items.Count = 3))
             Assert.Equal({"Pictures were removed from the working directory and it was successfully reloaded."}, loTexts)
             Assert.True(MainOf(loForm).goOptions.ServiceStarted)
-            loForm.BtnStop.PerformClick()
+
+            ' The options hold no pictures: the changer and its watch stop.
+            MainOf(loForm).goOptions.SetWorkingDirectory(Nothing)
+            loTexts = Answer(Sub() Pump(3000, Function() loForm.BtnStart.Enabled))
+            Assert.Equal({"There are no pictures on the working directory. The Obmeto Wallpaper Changer was stopped."}, loTexts)
+            Assert.False(loForm.TM1.Enabled)
         End Using
     End Sub
 

@@ -425,6 +425,7 @@ Public Class frmMain
             ' working directory is cleared.
             If lnThen < 0 Then
                 Me.loMain.StopChanger()
+                ToolManager(False)
                 Me.TextBox1.Text = Nothing
                 Me.loMain.goOptions.SetWorkingDirectory(Nothing)
                 With Me.NF1
@@ -470,6 +471,7 @@ Public Class frmMain
         Else
             If lnThen < 0 Then
                 Me.loMain.StopChanger()
+                ToolManager(False)
                 Me.TextBox1.Text = Nothing
                 Me.loMain.goOptions.SetWorkingDirectory(Nothing)
                 MsgBox("There are no pictures on the working directory. The Obmeto Wallpaper Changer was stopped.", MsgBoxStyle.Exclamation, "Obmeto Wallpaper Changer")
