@@ -115,7 +115,7 @@ Public Class frmMain
 
         ' A changer that is already running is not restarted, so OK only applies the new settings.
         If Not Me.loMain.goOptions.ServiceStarted Then
-            Me.loMain.StartChanger()
+            ToolManager(Me.loMain.StartChanger())
         End If
         Edit(False)
     End Sub
