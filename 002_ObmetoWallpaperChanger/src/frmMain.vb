@@ -40,9 +40,10 @@ Public Class frmMain
                     End If
                 End If
             Else
-                ' Cancelling the dialog disables Reload even if a folder was set before.
-                Me.MnuReload.Enabled = False
-                Me.BtnReload.Enabled = False
+                ' Cancelling the dialog keeps the folder in the box, and Reload stays enabled while
+                ' there is one.
+                Me.MnuReload.Enabled = Me.TextBox1.Text <> Nothing
+                Me.BtnReload.Enabled = Me.TextBox1.Text <> Nothing
             End If
         End With
     End Sub
@@ -339,6 +340,8 @@ Public Class frmMain
         Else
             MsgBox("Working directory was NOT reloaded.", MsgBoxStyle.Exclamation, "Obmeto Wallpaper Changer")
         End If
+
+        FillPicList()
     End Sub
 
     Private Sub MnuExit2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuExit2.Click
