@@ -34,8 +34,11 @@ Public Class MainClass
             goOptions = New Options()
         Else
             Dim loStream As New FileStream(cOptionFilePath, FileMode.Open)
-            goOptions = DirectCast(oFormat.Deserialize(loStream), Options)
-            loStream.Close()
+            Try
+                goOptions = DirectCast(oFormat.Deserialize(loStream), Options)
+            Finally
+                loStream.Close()
+            End Try
         End If
 
         ' The timer only polls once a second; the real change interval comes from NextChange in
@@ -102,6 +105,7 @@ Public Class MainClass
         ' The picture is re-encoded to a BMP at a fixed path, overwritten on each change, and the
         ' wallpaper is set from that copy.
         loPicture.Save(cBitmapPath, ImageFormat.Bmp)
+        loPicture.Dispose()
 
         loWallPaper.SetWallpaper(goOptions.CurrentPicture, cBitmapPath, goOptions.Style)
         goOptions.Rotate()
@@ -115,6 +119,7 @@ Public Class MainClass
 
         Dim loPicture As Image = Image.FromFile(tcPicturePath)
         loPicture.Save(cBitmapPath, ImageFormat.Bmp)
+        loPicture.Dispose()
         goOptions.CurrentPicture = tcPicturePath
 
         loWallPaper.SetWallpaper(goOptions.CurrentPicture, cBitmapPath, goOptions.Style)
