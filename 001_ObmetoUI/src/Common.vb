@@ -54,6 +54,8 @@ Public Class Common
             Case Common.FormPosition.TopRight
                 toForm.Location = New System.Drawing.Point(lnWidth - toForm.Width, 0)
         End Select
+        ' The working area need not start at the screen's origin (a taskbar at the top or left).
+        toForm.Location = Point.Add(toForm.Location, New Size(My.Computer.Screen.WorkingArea.Location))
 
     End Sub
 
