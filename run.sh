@@ -22,9 +22,9 @@ case "${1:-}" in
       "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
       Obmeto.Tests/bin/Debug/net48/Obmeto.Tests.dll -parallel none -noappdomain ;;
   start)
-    dotnet build 002_ObmetoWallpaperChanger/src/ObmetoWallpaperChanger.vbproj
+    dotnet build Obmeto.WallpaperChanger/ObmetoWallpaperChanger.vbproj
     desktop_key "$HOME"
     xvfb-run -a -s "-screen 0 1280x1024x24" mono \
-      002_ObmetoWallpaperChanger/src/bin/Debug/net48/ObmetoWallpaperChanger.exe ;;
+      Obmeto.WallpaperChanger/bin/Debug/net48/ObmetoWallpaperChanger.exe ;;
   *) echo "usage: ./run.sh test|start" >&2; exit 2 ;;
 esac
