@@ -292,7 +292,6 @@ Public Class Options
     ''' </summary>
     ''' <returns>The full path if the next picture to be displayed</returns>
     Public Function GetNextPicture() As String
-        Dim loRand As New Random(0)
         Dim loRandom As Random
         Dim llRandom As Long
         Dim lbIterate As Boolean = False

@@ -138,7 +138,7 @@ Public Class frmMain
 
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The window title includes the assembly version.
-        Me.Text = "Obmeto Wallpaper Changer " + String.Format("{0}", My.Application.Info.Version.ToString())
+        Me.Text = "Obmeto Wallpaper Changer " & My.Application.Info.Version.ToString()
         frmMain_VisibleChanged(Me, EventArgs.Empty)
 
         If Me.TextBox1.Text <> Nothing Then
