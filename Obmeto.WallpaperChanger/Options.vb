@@ -293,7 +293,7 @@ Public Class Options
     ''' <returns>The full path if the next picture to be displayed</returns>
     Public Function GetNextPicture() As String
         Dim loRandom As Random
-        Dim llRandom As Long
+        Dim llIndex As Long
         Dim lbIterate As Boolean = False
         Dim loPictures As IEnumerable(Of PictureInfo) = Nothing
 
@@ -306,19 +306,19 @@ Public Class Options
                     ' Sorting by full path equals sorting by file name here, because every picture
                     ' comes from the top level of one folder and shares the same directory prefix.
                     loPictures = moPictures.OrderBy(Function(pictureinfo) pictureinfo.PicturePath)
-                    For llRandom = 0 To loPictures.Count - 1
+                    For llIndex = 0 To loPictures.Count - 1
                         ' VB string equality treats Nothing and an empty string as equal, so with
                         ' no current picture the scan stops at position 0 and the first pick is
                         ' the second item in the order.
-                        If loPictures.ElementAtOrDefault(llRandom).PicturePath = mcCurrentPicture Or
+                        If loPictures.ElementAtOrDefault(llIndex).PicturePath = mcCurrentPicture Or
                             mcCurrentPicture = Nothing Then
                             Exit For
                         End If
                     Next
                 Case OrderBy.NameDesc
                     loPictures = moPictures.OrderByDescending(Function(pictureinfo) pictureinfo.PicturePath)
-                    For llRandom = 0 To loPictures.Count - 1
-                        If loPictures.ElementAtOrDefault(llRandom).PicturePath = mcCurrentPicture Or
+                    For llIndex = 0 To loPictures.Count - 1
+                        If loPictures.ElementAtOrDefault(llIndex).PicturePath = mcCurrentPicture Or
                             mcCurrentPicture = Nothing Then
                             Exit For
                         End If
@@ -327,16 +327,16 @@ Public Class Options
                     ' Date order uses the file creation time captured by SetPicture, not the last
                     ' write time.
                     loPictures = moPictures.OrderBy(Function(pictureinfo) pictureinfo.PictureDate)
-                    For llRandom = 0 To loPictures.Count - 1
-                        If loPictures.ElementAtOrDefault(llRandom).PicturePath = mcCurrentPicture Or
+                    For llIndex = 0 To loPictures.Count - 1
+                        If loPictures.ElementAtOrDefault(llIndex).PicturePath = mcCurrentPicture Or
                             mcCurrentPicture = Nothing Then
                             Exit For
                         End If
                     Next
                 Case OrderBy.DateDesc
                     loPictures = moPictures.OrderByDescending(Function(pictureinfo) pictureinfo.PictureDate)
-                    For llRandom = 0 To loPictures.Count - 1
-                        If loPictures.ElementAtOrDefault(llRandom).PicturePath = mcCurrentPicture Or
+                    For llIndex = 0 To loPictures.Count - 1
+                        If loPictures.ElementAtOrDefault(llIndex).PicturePath = mcCurrentPicture Or
                             mcCurrentPicture = Nothing Then
                             Exit For
                         End If
@@ -344,26 +344,26 @@ Public Class Options
                 Case Else
                     ' The random index is advanced by one at the next step like the ordered
                     ' positions.
-                    llRandom = loRandom.Next(0, moPictures.Count)
+                    llIndex = loRandom.Next(0, moPictures.Count)
             End Select
             ' Advances one step past the current picture and wraps after the last one, so with
             ' NameAsc over a.jpg, b.jpg and c.jpg where c.jpg is current, the next picture is
             ' a.jpg. A current picture that is not in the folder (the scan ran past the end)
             ' starts the order at its first picture.
-            If llRandom >= moPictures.Count - 1 Then llRandom = 0 Else llRandom += 1
+            If llIndex >= moPictures.Count - 1 Then llIndex = 0 Else llIndex += 1
             If mnOrder = OrderBy.Random Then
-                lbIterate = (mcCurrentPicture <> moPictures(llRandom).PicturePath)
+                lbIterate = (mcCurrentPicture <> moPictures(llIndex).PicturePath)
             Else
                 ' Ordered cases compare against the sorted sequence, not moPictures, because
-                ' llRandom is a position in that sequence.
-                lbIterate = (mcCurrentPicture <> loPictures.ElementAtOrDefault(llRandom).PicturePath)
+                ' llIndex is a position in that sequence.
+                lbIterate = (mcCurrentPicture <> loPictures.ElementAtOrDefault(llIndex).PicturePath)
             End If
             If moPictures.Count = 1 Then lbIterate = True
         Loop
         If mnOrder = OrderBy.Random Then
-            mcCurrentPicture = moPictures(llRandom).PicturePath
+            mcCurrentPicture = moPictures(llIndex).PicturePath
         Else
-            mcCurrentPicture = loPictures.ElementAtOrDefault(llRandom).PicturePath
+            mcCurrentPicture = loPictures.ElementAtOrDefault(llIndex).PicturePath
         End If
         Return mcCurrentPicture
     End Function
