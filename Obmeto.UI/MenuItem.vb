@@ -4,11 +4,11 @@
 Public Class MenuItem
     Private mcKey As String
     Private mcText As String
-    Private mcImageIndex As Integer
-    Private mcLarge As Boolean
-    Private mcVisible As Boolean
+    Private mnImageIndex As Integer
+    Private mbLarge As Boolean
+    Private mbVisible As Boolean
     Private mcParentKey As String
     Private mcApplication As String
-    Private mcMenuItems As MenuItem()
+    Private moMenuItems As MenuItem()
 
 End Class
